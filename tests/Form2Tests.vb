@@ -7,8 +7,19 @@ Public Class Form2Tests
         Return form
     End Function
 
-    Shared Function Timer(form As Form2) As Timer
+    Shared Function TimerOf(form As Form2) As Timer
         Return GetType(Form2).GetProperty("tmrSek", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+    End Function
+
+    ' The form, shown, gets the stand-in in place of the adapters that its load took, and selects it.
+    Shared Sub SelectStandIn(form As Form2, adapter As StubNetworkAdapter)
+        GetType(Form2).GetField("adapters", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, New NetworkInterface() {adapter})
+        Dim list As ListBox = form.Controls("lstNetworks")
+        list.SelectedIndex = list.Items.Add(adapter.Description)
+    End Sub
+
+    Shared Function StandIn() As StubNetworkAdapter
+        Return New StubNetworkAdapter("Stand-in Ethernet", "eth9", "{9}", IPAddress.Parse("127.0.0.1"), IPAddress.Parse("127.0.0.2"), PhysicalAddress.Parse("00155D0A0B0C")) With {.BytesSent = 2048000, .BytesReceived = 4096000}
     End Function
 
     <Fact>
@@ -28,7 +39,39 @@ Public Class Form2Tests
             Dim list As ListBox = form.Controls("lstNetworks")
             list.SelectedIndex = list.Items.IndexOf("lo")
             Assert.StartsWith("Beim Auslesen der Netzwerk Informationen", form.Controls("txtNetInfo").Text)
-            Assert.False(Timer(form).Enabled)
+            Assert.False(TimerOf(form).Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SelectingAdapterShowsDetailsAndStartsTimer()
+        Using form = Open()
+            SelectStandIn(form, StandIn())
+            Dim info = form.Controls("txtNetInfo").Text
+            Assert.Contains("Gateway Adress.............. : 127.0.0.1", info)
+            Assert.Contains("DHCP Server Adress.......... : 127.0.0.2", info)
+            Assert.Contains("Bytes Send.................. : 2048000(" & FormatNumber(2048000 / 1024 / 1024, 3) & " MB)", info)
+            Assert.Contains("MAC-Adress.................. : 00155D0A0B0C", info)
+            Assert.True(TimerOf(form).Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TickShowsSpeedSinceSelection()
+        Using form = Open()
+            Dim adapter = StandIn()
+            SelectStandIn(form, adapter)
+            adapter.BytesSent += 102400
+            adapter.BytesReceived += 204800
+            Dim up = form.Controls("lblUp")
+            Dim until = Date.Now.AddSeconds(5)
+            Do While up.Text = "..." AndAlso Date.Now < until
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            Loop
+            Assert.Equal(adapter.Description, form.Controls("lblNetwork").Text)
+            Assert.Equal(FormatNumber(100, 2) & " KB/s", up.Text)
+            Assert.Equal(FormatNumber(200, 2) & " KB/s", form.Controls("lblDown").Text)
         End Using
     End Sub
 
