@@ -88,14 +88,14 @@ Public Class Form2
     Private Sub tmrSek_Tick(sender As Object, e As EventArgs) Handles tmrSek.Tick
         For Each adapter In adapters
 
-            If adapter.Description = lstNetworks.Text Then
+            If adapter.Description = CurrentNet Then
                 'use "Properties" class to get the informations
                 Dim properties As IPInterfaceProperties = adapter.GetIPProperties()
 
                 Dim BytesSent, BytesReceived As Long
                 BytesSent = adapter.GetIPv4Statistics.BytesSent
                 BytesReceived = adapter.GetIPv4Statistics.BytesReceived
-                lblNetwork.Text = lstNetworks.Text
+                lblNetwork.Text = CurrentNet
                 ' Both values are divided by 1024 and subtracted. The tmrSek interval of 1000 ms
                 ' makes this per-second, e.g. 2,150,400 - 2,048,000 bytes = 102,400 / 1024 =
                 ' 100.00 KB/s.

@@ -11,11 +11,20 @@ Public Class Form2Tests
         Return GetType(Form2).GetProperty("tmrSek", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
     End Function
 
-    ' The form, shown, gets the stand-in in place of the adapters that its load took, and selects it.
-    Shared Sub SelectStandIn(form As Form2, adapter As StubNetworkAdapter)
-        GetType(Form2).GetField("adapters", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, New NetworkInterface() {adapter})
+    ' The form, shown, gets the stand-ins in place of the adapters that its load took, and selects the first.
+    Shared Sub SelectStandIn(form As Form2, ParamArray adapters As StubNetworkAdapter())
+        GetType(Form2).GetField("adapters", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, adapters)
         Dim list As ListBox = form.Controls("lstNetworks")
-        list.SelectedIndex = list.Items.Add(adapter.Description)
+        list.Items.AddRange(adapters.Select(Function(a) a.Description).ToArray())
+        list.SelectedIndex = list.Items.IndexOf(adapters(0).Description)
+    End Sub
+
+    Shared Sub WaitForTick(label As Control, textBefore As String)
+        Dim until = Date.Now.AddSeconds(5)
+        Do While label.Text = textBefore AndAlso Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
     End Sub
 
     Shared Function StandIn() As StubNetworkAdapter
@@ -64,14 +73,26 @@ Public Class Form2Tests
             adapter.BytesSent += 102400
             adapter.BytesReceived += 204800
             Dim up = form.Controls("lblUp")
-            Dim until = Date.Now.AddSeconds(5)
-            Do While up.Text = "..." AndAlso Date.Now < until
-                Application.DoEvents()
-                Threading.Thread.Sleep(10)
-            Loop
+            WaitForTick(up, "...")
             Assert.Equal(adapter.Description, form.Controls("lblNetwork").Text)
             Assert.Equal(FormatNumber(100, 2) & " KB/s", up.Text)
             Assert.Equal(FormatNumber(200, 2) & " KB/s", form.Controls("lblDown").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TickKeepsLastWorkingAdapterWhenNextSelectionFails()
+        Using form = Open()
+            Dim adapter = StandIn()
+            Dim noGateway As New StubNetworkAdapter("Stand-in without gateway", "eth8", "{8}", Nothing, Nothing, PhysicalAddress.None)
+            SelectStandIn(form, adapter, noGateway)
+            Dim list As ListBox = form.Controls("lstNetworks")
+            list.SelectedIndex = list.Items.IndexOf(noGateway.Description)
+            adapter.BytesSent += 51200
+            Dim up = form.Controls("lblUp")
+            WaitForTick(up, "...")
+            Assert.Equal(adapter.Description, form.Controls("lblNetwork").Text)
+            Assert.Equal(FormatNumber(50, 2) & " KB/s", up.Text)
         End Using
     End Sub
 
