@@ -102,8 +102,8 @@ Public Class Form2
                 lblUp.Text = FormatNumber((BytesSent / 1024) - (lastUp / 1024), 2) & " KB/s"
                 lblDown.Text = FormatNumber((BytesReceived / 1024) - (lastDown / 1024), 2) & " KB/s"
                 ' These readings become the baseline for the next tick.
-                lastUp = adapter.GetIPv4Statistics.BytesSent
-                lastDown = adapter.GetIPv4Statistics.BytesReceived
+                lastUp = BytesSent
+                lastDown = BytesReceived
             End If
         Next
     End Sub
