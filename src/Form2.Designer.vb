@@ -30,7 +30,7 @@ Partial Class Form2
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.aaaa = New System.Windows.Forms.Label()
+        Me.lblNetworkCaption = New System.Windows.Forms.Label()
         Me.tmrSek = New System.Windows.Forms.Timer(Me.components)
         Me.txtNetInfo = New System.Windows.Forms.TextBox()
         Me.SuspendLayout()
@@ -98,14 +98,14 @@ Partial Class Form2
         Me.Label1.TabIndex = 8
         Me.Label1.Text = "Geschwindigkeiten"
         '
-        'aaaa
+        'lblNetworkCaption
         '
-        Me.aaaa.AutoSize = True
-        Me.aaaa.Location = New System.Drawing.Point(484, 169)
-        Me.aaaa.Name = "aaaa"
-        Me.aaaa.Size = New System.Drawing.Size(55, 13)
-        Me.aaaa.TabIndex = 7
-        Me.aaaa.Text = "Netzwerk:"
+        Me.lblNetworkCaption.AutoSize = True
+        Me.lblNetworkCaption.Location = New System.Drawing.Point(484, 169)
+        Me.lblNetworkCaption.Name = "lblNetworkCaption"
+        Me.lblNetworkCaption.Size = New System.Drawing.Size(55, 13)
+        Me.lblNetworkCaption.TabIndex = 7
+        Me.lblNetworkCaption.Text = "Netzwerk:"
         '
         'tmrSek
         '
@@ -132,7 +132,7 @@ Partial Class Form2
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.aaaa)
+        Me.Controls.Add(Me.lblNetworkCaption)
         Me.Controls.Add(Me.lstNetworks)
         Me.Name = "Form2"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
@@ -148,7 +148,7 @@ Partial Class Form2
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents aaaa As System.Windows.Forms.Label
+    Friend WithEvents lblNetworkCaption As System.Windows.Forms.Label
     Friend WithEvents tmrSek As System.Windows.Forms.Timer
     Friend WithEvents txtNetInfo As System.Windows.Forms.TextBox
 End Class
