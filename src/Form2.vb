@@ -14,10 +14,6 @@ Public Class Form2
 
         adapters = NetworkInterface.GetAllNetworkInterfaces()
         For Each adapter In adapters
-
-            'use "Properties" class to get the informations
-            Dim properties As IPInterfaceProperties = adapter.GetIPProperties()
-
             lstNetworks.Items.Add(adapter.Description)
         Next
     End Sub
@@ -89,9 +85,6 @@ Public Class Form2
         For Each adapter In adapters
 
             If adapter.Description = CurrentNet Then
-                'use "Properties" class to get the informations
-                Dim properties As IPInterfaceProperties = adapter.GetIPProperties()
-
                 Dim BytesSent, BytesReceived As Long
                 BytesSent = adapter.GetIPv4Statistics.BytesSent
                 BytesReceived = adapter.GetIPv4Statistics.BytesReceived
